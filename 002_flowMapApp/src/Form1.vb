@@ -40,7 +40,7 @@ Public Class Form1
 
         g_projProperties.MdiParent = Me
         If g_showStartUp = True Then
-            Dim tmp As New startup()
+            g_startupForm = New startup()
             ' The startup form is shown maximized inside this container only when g_showStartUp is
             ' set. The load handlers hide it once data arrives.
             g_startupForm.MdiParent = Me
@@ -168,6 +168,7 @@ Public Class Form1
             g_pointForm.Close()
             g_matrixForm.Close()
             g_placesForm.Close()
+            e.Cancel = False
 
         ElseIf (userChoice = MsgBoxResult.No) Then
 
@@ -175,6 +176,7 @@ Public Class Form1
             g_pointForm.Close()
             g_matrixForm.Close()
             g_placesForm.Close()
+            e.Cancel = False
         Else
             ' Cancel leaves the main form and every child window open; only Yes and No go on to
             ' close the shared forms.

@@ -2,7 +2,7 @@ Module MainModule
 
     <STAThread()> _
     Sub main(ByVal args() As String)
-
+        setGlobalDefaults()
 
         Dim f1 As New Form1()
         ' Only "open <path>" as the first two arguments opens a project first.

@@ -71,6 +71,7 @@ Module Module2
         g_selectionType = "col"
 
         g_svgFiles = New Collection
+        g_svgFileType = New Collection
         g_svgMapNum = 0
 
     End Function
@@ -871,7 +872,162 @@ Module Module2
     End Function
 
     Public Function selectNameFieldShapeFile(ByVal aFN As String, ByVal parent As Form) As String
+        ' Lists the shapefile's attribute fields and lets the user pick the one that names the
+        ' locations: "" when cancelled, when the answer is no field name, or when there are none.
+        Dim fieldNames As New List(Of String)
+        Using reader As NetTopologySuite.IO.Esri.Shapefiles.Readers.ShapefileReader = NetTopologySuite.IO.Esri.Shapefile.OpenRead(aFN, Nothing)
+            For Each aField As NetTopologySuite.IO.Esri.Dbf.Fields.DbfField In reader.Fields
+                fieldNames.Add(aField.Name)
+            Next
+        End Using
+        If fieldNames.Count = 0 Then
+            Return ""
+        End If
+        Dim chosen As String = InputBox("Field that holds the location names:" & vbCrLf & String.Join(", ", fieldNames), "Location Names", fieldNames(0))
+        If fieldNames.Contains(chosen) Then
+            Return chosen
+        End If
+        Return ""
+    End Function
 
+    ''' <summary>
+    ''' Reads a point shapefile as loadPoints reads a point file: location n at g_dataPoints(n - 1),
+    ''' one spare element at the end, one grid row a point. With a chosen name field, the Location
+    ''' Names window lists each point's name as "N: name".
+    ''' </summary>
+    Public Function loadPointsFromShapeFile(ByVal aFN As String, ByVal parent As Form1) As Boolean
+        g_pointForm.MdiParent = parent
+        g_pointForm.Show()
+
+        Dim nameField As String = selectNameFieldShapeFile(aFN, parent)
+        Dim features() As NetTopologySuite.Features.Feature = NetTopologySuite.IO.Esri.Shapefile.ReadAllFeatures(aFN, Nothing)
+        Dim i As Integer
+
+        ReDim g_dataPoints(features.Length)
+        g_pointForm.Grid1.Redim(features.Length + 1, 3)
+        g_placesForm.ListBox1.BeginUpdate()
+        If nameField <> "" Then
+            g_placesForm.ListBox1.Items.Clear()
+        End If
+
+        For i = 0 To features.Length - 1
+            Dim aX As Single = CSng(features(i).Geometry.Coordinate.X)
+            Dim aY As Single = CSng(features(i).Geometry.Coordinate.Y)
+            widenMapExtents(aX, aY)
+
+            g_pointForm.Grid1.Item(i + 1, 0) = New SourceGrid.Cell(i + 1)
+            g_pointForm.Grid1.Item(i + 1, 1) = New SourceGrid.Cell(aX)
+            g_pointForm.Grid1.Item(i + 1, 2) = New SourceGrid.Cell(aY)
+            g_pointForm.Grid1.Item(i + 1, 1).CellEditor = New SourceGrid.CellEditor.TextBoxEditor
+            g_pointForm.Grid1.Item(i + 1, 2).CellEditor = New SourceGrid.CellEditor.TextBoxEditor
+            g_dataPoints(i) = New PointF(aX, aY)
+
+            If nameField <> "" Then
+                g_placesForm.ListBox1.Items.Add((i + 1) & ": " & Convert.ToString(features(i).Attributes(nameField)).Trim)
+            End If
+        Next
+        g_placesForm.ListBox1.EndUpdate()
+
+        g_pointForm.Grid1.AutoSizeAll()
+        g_pointForm.Text = g_pointForm.Text & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
+
+        If nameField <> "" Then
+            g_usePlaceNames = True
+            g_placesForm.MdiParent = parent
+            g_placesForm.Show()
+            parent.MenuItem20.Enabled = True
+        End If
+        Return True
+    End Function
+
+    ''' <summary>Widens the map extents to take in the point (x, y).</summary>
+    Public Sub widenMapExtents(ByVal x As Single, ByVal y As Single)
+        g_mapMinX = Math.Min(g_mapMinX, x)
+        g_mapMaxX = Math.Max(g_mapMaxX, x)
+        g_mapMinY = Math.Min(g_mapMinY, y)
+        g_mapMaxY = Math.Max(g_mapMaxY, y)
+    End Sub
+
+    ''' <summary>Values in the table and polygon files stand between spaces, tabs or commas.</summary>
+    Private ReadOnly valueSeparators() As Char = {" "c, ControlChars.Tab, ","c}
+
+    ''' <summary>
+    ''' Reads the interaction table: one row a line, blank lines skipped; row i, column j is the flow
+    ''' from location i to location j. Shows it in the Interaction Table window under a header row
+    ''' and column of location numbers.
+    ''' </summary>
+    Public Function loadmatrix(ByVal aFN As String, ByVal parent As Form1) As Boolean
+        Dim tableRows As New List(Of String())
+        Dim numCols As Integer = 0
+        Dim i, j As Integer
+
+        Dim myReader As New StreamReader(aFN)
+        While myReader.Peek > -1
+            Dim values() As String = myReader.ReadLine.Split(valueSeparators, StringSplitOptions.RemoveEmptyEntries)
+            If values.Length > 0 Then
+                tableRows.Add(values)
+                numCols = Math.Max(numCols, values.Length)
+            End If
+        End While
+        myReader.Close()
+
+        ' Two spare indexes in each dimension: savematrix writes 0 to GetUpperBound - 2.
+        ReDim g_dataMatrix(tableRows.Count + 1, numCols + 1)
+
+        With g_matrixForm.Grid1
+            .Redim(tableRows.Count + 1, numCols + 1)
+            .Item(0, 0) = New SourceGrid.Cell("")
+            .Item(0, 0).BackColor = Color.LightSteelBlue
+            For j = 1 To numCols
+                .Item(0, j) = New SourceGrid.Cell(j)
+                .Item(0, j).BackColor = Color.LightSteelBlue
+            Next
+            For i = 0 To tableRows.Count - 1
+                .Item(i + 1, 0) = New SourceGrid.Cell(i + 1)
+                .Item(i + 1, 0).BackColor = Color.LightSteelBlue
+                For j = 0 To numCols - 1
+                    If j < tableRows(i).Length Then
+                        g_dataMatrix(i, j) = CDbl(tableRows(i)(j))
+                    End If
+                    .Item(i + 1, j + 1) = New SourceGrid.Cell(g_dataMatrix(i, j))
+                Next
+            Next
+            .AutoSizeAll()
+        End With
+
+        g_matrixForm.Text = g_matrixForm.Text & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
+        g_matrixForm.MdiParent = parent
+        g_matrixForm.Show()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Reads the background polygons that saveBackgroundPolys writes: "-9" opens each polygon, each
+    ''' following line is one vertex "x y", "e" ends the file. They become g_backgroundPolyColl.
+    ''' </summary>
+    Public Function readMapDataFile(ByVal aFN As String) As Collection
+        Dim polys As New Collection
+        Dim aPoly As Polygon = Nothing
+        Dim tmpStr As String
+
+        Dim myReader As New StreamReader(aFN)
+        While myReader.Peek > -1
+            tmpStr = myReader.ReadLine.Trim
+            If tmpStr = "e" Then
+                Exit While
+            ElseIf tmpStr = "-9" Then
+                aPoly = New Polygon
+                polys.Add(aPoly)
+            ElseIf tmpStr.Length > 0 Then
+                Dim values() As String = tmpStr.Split(valueSeparators, StringSplitOptions.RemoveEmptyEntries)
+                aPoly.Add(CDbl(values(0)), CDbl(values(1)))
+                widenMapExtents(CSng(values(0)), CSng(values(1)))
+            End If
+        End While
+        myReader.Close()
+
+        g_backgroundPolyColl = polys
+        Return polys
     End Function
 
     ''' <summary>
