@@ -544,17 +544,17 @@ Module Module2
             Case "POINTS"
                 If varval <> "no data" Then
                     'MAKE SURE ON SAVING OF PROJECT THAT THE POINT FILE THAT IS SAVED IS THE SAME AS THE PROJECT NAME...AND OPEN SELECTED IS THAT SAME NAME
-                    loadPoints(projpath & "\" & varval, parent)
+                    loadPoints(Path.Combine(projpath, varval), parent)
                 End If
 
             Case "MATRIX"
                 If varval <> "no data" Then
-                    loadmatrix(projpath & "\" & varval, parent)
+                    loadmatrix(Path.Combine(projpath, varval), parent)
                 End If
 
             Case "BACKGROUNDPOLYS"
                 If varval <> "no data" Then
-                    readMapDataFile(projpath & "\" & varval)
+                    readMapDataFile(Path.Combine(projpath, varval))
                 End If
 
             Case "BACKGROUNDPOLY_FILLCOLOR"
@@ -819,7 +819,7 @@ Module Module2
 
             Case "PLACENAMES"
                 If varval <> "no data" Then
-                    openPlaceNames(projpath & "\" & varval, parent)
+                    openPlaceNames(Path.Combine(projpath, varval), parent)
 
                 End If
 

@@ -6,6 +6,7 @@ Friend Module TestSupport
     ''' <summary>Fresh settings and a shown main window, as MainModule.main starts the program.</summary>
     Function StartProgram() As Form1
         setGlobalDefaults()
+        g_showStartUp = True
         g_dataPoints = Nothing
         g_dataMatrix = Nothing
         g_mapMinX = Single.MaxValue : g_mapMaxX = Single.MinValue
@@ -39,20 +40,31 @@ Friend Module TestSupport
     End Sub
 
     ''' <summary>
-    ''' Answers the next modal windows in turn (message boxes, file dialogs), each with the next
-    ''' result; returns the captions of the windows answered.
+    ''' Answers the next modal windows in turn (message boxes, file dialogs): a DialogResult closes
+    ''' the window with it, a String is typed into a file dialog as the file name and confirmed.
+    ''' Returns the captions of the windows answered.
     ''' </summary>
-    Function AnswerModals(ByVal ParamArray answers() As DialogResult) As List(Of String)
-        Dim pending As New Queue(Of DialogResult)(answers)
+    Function AnswerModals(ByVal ParamArray answers() As Object) As List(Of String)
+        Dim pending As New Queue(Of Object)(answers)
         Dim answered As New List(Of String)
+        Dim done As New HashSet(Of Form)
         Dim aTimer As New Timer With {.Interval = 200}
         AddHandler aTimer.Tick, Sub()
-                                    For Each aForm As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                        If aForm.Modal And aForm.Visible And pending.Count > 0 Then
-                                            answered.Add(aForm.Text)
-                                            aForm.DialogResult = pending.Dequeue()
-                                        End If
-                                    Next
+                                    ' The newest modal window is the one on top.
+                                    Dim aForm As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal And f.Visible And Not f.IsMdiChild And Not done.Contains(f))
+                                    If aForm Is Nothing Or pending.Count = 0 Then Return
+                                    done.Add(aForm)
+                                    answered.Add(aForm.Text)
+                                    Dim answer As Object = pending.Dequeue()
+                                    ' Answered after this tick: closing a window may open the next one.
+                                    aForm.BeginInvoke(Sub()
+                                                          If TypeOf answer Is String Then
+                                                              aForm.Controls.OfType(Of ComboBox).First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = answer
+                                                              aForm.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" Or b.Text = "Open").PerformClick()
+                                                          Else
+                                                              aForm.DialogResult = answer
+                                                          End If
+                                                      End Sub)
                                     If pending.Count = 0 Then aTimer.Stop()
                                 End Sub
         aTimer.Start()
