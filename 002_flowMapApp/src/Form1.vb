@@ -226,7 +226,7 @@ Public Class Form1
         p.EnableRaisingEvents = False
         ' The help page path is built from the application base directory, so the help folder has
         ' to sit beside the executable.
-        p.Start("IExplore.exe", System.AppDomain.CurrentDomain.BaseDirectory & "help\flowmap_help.htm")
+        p.Start("IExplore.exe", Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "help", "flowmap_help.htm"))
     End Sub
 
     ''' <summary>Handles the Point Location Dialog from the Main Form's Load Menu.</summary>
