@@ -87,8 +87,8 @@ Module MapDrawing
                 If i <> j Then tableSum = tableSum + g_dataMatrix(i, j)
             Next
         Next
-        Dim aveFlow As Double = IIf(flows.Count > 0, sumFlow / Math.Max(flows.Count, 1), 0)
-        Dim tableAverage As Double = IIf(numLoc > 1, tableSum / Math.Max(numLoc * (numLoc - 1), 1), 0)
+        Dim aveFlow As Double = sumFlow / Math.Max(flows.Count, 1)
+        Dim tableAverage As Double = tableSum / Math.Max(numLoc * (numLoc - 1), 1)
         g_flowMaxFlow = CInt(maxFlow)
         g_flowAveFlow = CInt(aveFlow)
         g_flowThresholdAverage = CSng(tableAverage)
