@@ -16,7 +16,7 @@ Public Class FlowMapTests
 
     ''' <summary>Presses Create Flow Map and returns the drawn flows by id, in drawing order.</summary>
     Private Function CreateMap() As List(Of XmlElement)
-        ClickToolbarButton(f1, 4)
+        ClickToolbarButton(f1.ToolBar1, 4)
         Return Elements(MapSvg(NewestMap()), "//s:g[@id='flows']/*")
     End Function
 
@@ -103,7 +103,7 @@ Public Class FlowMapTests
         g_flowSel = True
         g_flowThresholdType = 2
         Dim asked As List(Of String) = AnswerModals(DialogResult.OK)
-        ClickToolbarButton(f1, 4)
+        ClickToolbarButton(f1.ToolBar1, 4)
         Assert.Single(asked)
         Assert.Equal(0, g_svgFiles.Count)
 

@@ -19,8 +19,7 @@ Public Class MapFormTests
     ''' <summary>Presses Save Map As and answers the dialogs; returns their captions.</summary>
     Private Function SaveMapAs(ByVal aMap As MapForm, ByVal ParamArray answers() As Object) As List(Of String)
         Dim asked As List(Of String) = AnswerModals(answers)
-        Dim onButtonClick = GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        onButtonClick.Invoke(aMap.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(aMap.ToolBarButton1)})
+        ClickToolbarButton(aMap.ToolBar1, 0)
         Return asked
     End Function
 

@@ -13,7 +13,7 @@ Public Class NamesTests
         Assert.True(g_useSelectionSet)
 
         ' The toolbar's Clear Selections clears the names list while names are in use.
-        ClickToolbarButton(f1, 3)
+        ClickToolbarButton(f1.ToolBar1, 3)
         Assert.Equal(-1, g_placesForm.ListBox1.SelectedIndex)
         Assert.False(g_useSelectionSet)
 

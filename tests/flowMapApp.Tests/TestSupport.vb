@@ -26,9 +26,9 @@ Friend Module TestSupport
         Return fileName
     End Function
 
-    Sub ClickToolbarButton(ByVal f1 As Form1, ByVal index As Integer)
+    Sub ClickToolbarButton(ByVal aToolBar As ToolBar, ByVal index As Integer)
         Dim onButtonClick = GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-        onButtonClick.Invoke(f1.ToolBar1, New Object() {New ToolBarButtonClickEventArgs(f1.ToolBar1.Buttons(index))})
+        onButtonClick.Invoke(aToolBar, New Object() {New ToolBarButtonClickEventArgs(aToolBar.Buttons(index))})
     End Sub
 
     Sub PumpUntil(ByVal done As Func(Of Boolean))
