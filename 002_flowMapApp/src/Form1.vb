@@ -298,6 +298,7 @@ Public Class Form1
             ' Redrawing is held until EndUpdate after the read loop, so the list is not repainted
             ' for each added name.
             g_placesForm.ListBox1.BeginUpdate()
+            g_placesForm.ListBox1.Items.Clear()
             Dim sFName = OpenFileDialog1.FileName
             Dim oFS As New FileStream(sFName, FileMode.OpenOrCreate, FileAccess.Read, FileShare.Read)
             Dim oSR As New StreamReader(oFS)

@@ -10,7 +10,9 @@ Module MainModule
 
             If args(0) = "open" Then
                 MsgBox("Open: " + args(1))
-                openProject(args(1), f1)
+                ' An MDI child loads only once its parent shows, and the Locations window's Load
+                ' resets its grid: the project opens as the main window loads, before it is drawn.
+                AddHandler f1.Load, Sub() openProject(args(1), f1)
 
             End If
 

@@ -22,4 +22,18 @@ Public Class NamesTests
         Assert.Equal(New String() {"Amsterdam", "Berlin", "Cairo"}, File.ReadAllLines(saved).Select(Function(line) line.Trim()).ToArray())
         f1.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub LoadLocationNamesTwiceListsEachNameOnce()
+        Dim f1 As Form1 = StartProgram()
+        Dim plc As String = DataFile("names.plc", "Alpha", "Beta", "", "Gamma", "Delta")
+
+        For Each attempt As Integer In {1, 2}
+            AnswerModals(plc)
+            f1.MenuItem23.PerformClick()
+        Next
+
+        Assert.Equal(New Object() {"1: Alpha", "2: Beta", "3: Gamma", "4: Delta"}, g_placesForm.ListBox1.Items.Cast(Of Object).ToArray())
+        f1.Dispose()
+    End Sub
 End Class

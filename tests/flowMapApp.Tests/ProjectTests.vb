@@ -83,7 +83,9 @@ Public Class ProjectTests
 
         Assert.Equal(3, asked.Count)
         Assert.StartsWith("Flow Mapper - " & fmp.Substring(0, fmp.Length - 4), asked(1))
-        Assert.Equal(3, g_dataPoints.Length - 1)
+        ' The Locations window lists the project's three points under its header row.
+        Assert.Equal(4, g_pointForm.Grid1.Rows)
+        Assert.Equal(5.0!, g_pointForm.Grid1.Item(3, 1).Value)
     End Sub
 
     <Fact>
