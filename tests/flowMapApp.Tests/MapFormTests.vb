@@ -59,4 +59,30 @@ Public Class MapFormTests
         Assert.Equal(0, g_svgFiles.Count)
         f1.Dispose()
     End Sub
+
+    <Fact>
+    Public Sub SaveMapAsPngPicturesTheMapAsShown()
+        Dim f1 As Form1 = StartProgram()
+        loadPoints(DataFile("two.pts", "0 0", "100 100"), f1)
+        loadmatrix(DataFile("two.pmx", "0 10", "10 0"), f1)
+        ' Project Settings' band colour.
+        g_lineFillColor = Color.FromArgb(200, 30, 40)
+        ClickToolbarButton(f1.ToolBar1, 4)
+        Dim aMap As MapForm = f1.MdiChildren.OfType(Of MapForm).Single()
+        PumpUntil(Function() Not aMap.firstTime)
+
+        Dim png As String = Path.ChangeExtension(DataFile("map.svg"), ".png")
+        SaveMapAs(aMap, png)
+
+        Using picture As New Bitmap(png)
+            Dim bandPixels As Integer = 0
+            For x As Integer = 0 To picture.Width - 1
+                For y As Integer = 0 To picture.Height - 1 Step 2
+                    If picture.GetPixel(x, y).ToArgb() = g_lineFillColor.ToArgb() Then bandPixels += 1
+                Next
+            Next
+            Assert.True(bandPixels > 100, bandPixels & " pixels of the band colour")
+        End Using
+        f1.Dispose()
+    End Sub
 End Class
