@@ -306,7 +306,7 @@ Module MapDrawing
     ''' </summary>
     Private Function showMap(ByVal svg As StringBuilder, ByVal mapType As String, ByVal parent As Form1) As MapForm
         svg.AppendLine("</svg>")
-        Dim fileName As String = Path.Combine(Path.GetTempPath(), "flowmap" & Guid.NewGuid().ToString("N") & ".svg")
+        Dim fileName As String = newMapFileName()
         File.WriteAllText(fileName, svg.ToString())
 
         g_svgMapNum = g_svgMapNum + 1
@@ -320,6 +320,11 @@ Module MapDrawing
         aMap.MdiParent = parent
         aMap.Show()
         Return aMap
+    End Function
+
+    ''' <summary>A new temporary file name for a map window's SVG.</summary>
+    Public Function newMapFileName() As String
+        Return Path.Combine(Path.GetTempPath(), "flowmap" & Guid.NewGuid().ToString("N") & ".svg")
     End Function
 
     Private Function pageX(ByVal x As Double) As Double

@@ -185,14 +185,16 @@ Public Class MapForm
     End Sub
 
     ''' <summary>
-    ''' Deletes this map's temporary SVG and drops its entry, keyed by thisMapNum as text, from
-    ''' Module1.g_svgFiles.
+    ''' Once the window has closed (a cancelled close, such as Cancel at the exit prompt, does not
+    ''' get here), deletes this map's temporary SVG and drops its entries, keyed by thisMapNum as
+    ''' text, from Module1.g_svgFiles and Module1.g_svgFileType.
     ''' </summary>
-    Private Sub Form5_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub Form5_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
         ' The path is read before Remove because it comes from the entry being removed.
         Dim svgfilename As String = Module1.g_svgFiles(CStr(thisMapNum))
         Module1.g_svgFiles.Remove(CStr(thisMapNum))
+        Module1.g_svgFileType.Remove(CStr(thisMapNum))
         ' Delete the file.
         System.IO.File.Delete(svgfilename)
 

@@ -468,6 +468,11 @@ Module Module2
 
         End If
 
+        ' The open map windows close, and their entries go, before the project's maps come in.
+        For Each aChild As Form In parent.MdiChildren
+            If TypeOf aChild Is MapForm Then aChild.Close()
+        Next
+
         Cursor.Current = Cursors.WaitCursor
 
         ' With OpenOrCreate a missing file is created empty and nothing is loaded, yet the project
@@ -523,11 +528,10 @@ Module Module2
 
     Public Function assignGlobalVar(ByVal varname As String, ByVal varval As String, ByVal parent As Form1, ByVal projpath As String)
 
-        ' Only the last character of the key becomes the collection key. SVGMAP_0 to SVGMAP_9 give
-        ' distinct keys, but SVGMAP_10 maps to "0" again and Collection.Add throws on the repeated
-        ' key. This test runs before the Select, which leaves these keys to Case Else.
+        ' The number after "SVGMAP_" becomes the collection key, so SVGMAP_10 gives "10". This
+        ' test runs before the Select, which leaves these keys to Case Else.
         If InStr(varname, "SVGMAP_") Then
-            g_svgFileType.Add(varval, CStr(CInt(Right(varname, 1))))
+            g_svgFileType.Add(varval, CStr(CInt(Mid(varname, Len("SVGMAP_") + 1))))
 
         End If
 
@@ -1228,17 +1232,10 @@ Module Module2
         i = 0
         j = 0
         For Each fn In g_svgFiles
-            If g_Project_Open = True Then
-                ' With a project open the map files are copied; otherwise they are moved and no
-                ' longer exist at their old paths. File.Copy without the overwrite flag throws if
-                ' the target already exists. Maps are numbered in collection order from 0, so
-                ' destPath "C:\maps\trip" gives "C:\maps\trip0.svg", then "C:\maps\trip1.svg".
-                System.IO.File.Copy(fn, destPath & CStr(i) & ".svg")
-
-            Else
-                System.IO.File.Move(fn, destPath & CStr(i) & ".svg")
-
-            End If
+            ' The map files are copied, overwriting, so each map window keeps its own file. Maps
+            ' are numbered in collection order from 0, so destPath "C:\maps\trip" gives
+            ' "C:\maps\trip0.svg", then "C:\maps\trip1.svg".
+            System.IO.File.Copy(fn, destPath & CStr(i) & ".svg", True)
 
             i = i + 1
 
@@ -1328,8 +1325,10 @@ Module Module2
         For Each aFileType In g_svgFileType
 
             ' projpath "C:\maps\" and mapPath "trip" give "C:\maps\trip0.svg", the name
-            ' saveAllOpenMaps writes for destPath "C:\maps\trip".
-            fn = projpath & mapPath & CStr(i) & ".svg"
+            ' saveAllOpenMaps writes for destPath "C:\maps\trip". The window shows a temporary
+            ' copy, as a created map, so closing it leaves the project's file alone.
+            fn = newMapFileName()
+            File.Copy(projpath & mapPath & CStr(i) & ".svg", fn)
             aMap = New MapForm
             aMap.Text = "Flow Map " & CStr(i) & " - " & aFileType
             aMap.MdiParent = parent
@@ -1343,7 +1342,7 @@ Module Module2
             'INCREMENT WHEN LOADING MAPS
             g_svgMapNum = i
             ' Map files are keyed by their index as a string, and g_svgMapNum ends at the last
-            ' index, count - 1. Adding a key already in g_svgFiles throws.
+            ' index, count - 1. openProject has closed the map windows, so g_svgFiles is empty.
             g_svgFiles.Add(fn, CStr(g_svgMapNum))
             i = i + 1
 

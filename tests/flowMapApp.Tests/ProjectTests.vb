@@ -67,9 +67,8 @@ Public Class ProjectTests
         Assert.True(f2.MenuItem15.Enabled And f2.MenuItem20.Enabled And f2.MenuItem5.Enabled)
         Assert.True(f2.ToolBarButton3.Enabled And f2.ToolBarButton5.Enabled)
         Dim aMap As MapForm = f2.MdiChildren.OfType(Of MapForm).Single()
-        Assert.Equal(fmp.Substring(0, fmp.Length - 4) & "0.svg", aMap.thisSource)
+        Assert.Equal(File.ReadAllText(fmp.Substring(0, fmp.Length - 4) & "0.svg"), File.ReadAllText(aMap.thisSource))
         Assert.Equal("Flow Map 0 - Net", aMap.Text)
-        Assert.True(File.Exists(aMap.thisSource))
         f2.Dispose()
     End Sub
 
@@ -111,18 +110,62 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
-    Public Sub ExitAsksToSave_CancelKeepsTheProgramOpen_YesAndNoClose()
-        For Each answers As Object() In {New Object() {DialogResult.Cancel}, New Object() {DialogResult.No}, New Object() {DialogResult.Yes, DialogResult.Cancel}}
+    Public Sub ExitAsksToSave_CancelKeepsTheProgramAndMapOpen_NoCloses_YesSavesTheMap()
+        Dim fmp As String = Path.Combine(Path.GetDirectoryName(DataFile("a.pts")), "exit.fmp")
+        For Each answers As Object() In {New Object() {DialogResult.Cancel}, New Object() {DialogResult.No}, New Object() {DialogResult.Yes, fmp}}
             Dim f1 As Form1 = StartProgram()
             ' A shown Locations window cancels its own closing.
             loadPoints(DataFile("a.pts", "1 2"), f1)
+            g_backgroundPolyColl = readMapDataFile(DataFile("a.ply", "-9", "0 0", "10 0", "0 10", "e"))
+            drawBackgroundMap(f1)
+            Dim aMap As MapForm = f1.MdiChildren.OfType(Of MapForm).Single()
 
             Dim asked As List(Of String) = AnswerModals(answers)
             f1.MenuItem14.PerformClick()
 
             Assert.Equal("Close Project...", asked(0))
             Assert.Equal(answers(0) = DialogResult.Cancel, Not f1.IsDisposed)
+            ' Only a real close deletes the map window's file.
+            Assert.Equal(answers(0) = DialogResult.Cancel, File.Exists(aMap.thisSource))
             f1.Dispose()
         Next
+        Assert.Contains("SVGMAP_0", File.ReadAllLines(fmp))
+        Assert.True(File.Exists(fmp.Substring(0, fmp.Length - 4) & "0.svg"))
+    End Sub
+
+    <Fact>
+    Public Sub ProjectKeepsItsElevenMapsThroughSaveTwiceReopenSaveAndExit()
+        Dim f1 As Form1 = StartProgram()
+        loadPoints(DataFile("a.pts", "10 10", "20 15", "30 5", "25 25"), f1)
+        loadmatrix(DataFile("a.pmx", "0 5 7 1", "1 0 2 9", "3 6 0 4", "2 2 2 0"), f1)
+        For i As Integer = 1 To 11
+            runSimulation(f1)
+        Next
+        Dim fmp As String = Path.Combine(Path.GetDirectoryName(DataFile("a.pts")), "a.fmp")
+        Dim lastMap As String = fmp.Substring(0, fmp.Length - 4) & "10.svg"
+
+        AnswerModals(fmp)
+        f1.MenuItem3.PerformClick()
+        ' The second save answers the dialog's own question whether to overwrite a.fmp.
+        AnswerModals(fmp, DialogResult.OK)
+        f1.MenuItem3.PerformClick()
+        ' Reopened beside a map just created.
+        runSimulation(f1)
+        AnswerModals(fmp)
+        f1.MenuItem2.PerformClick()
+        Assert.Equal(11, f1.MdiChildren.OfType(Of MapForm).Count())
+        AnswerModals(fmp, DialogResult.OK)
+        f1.MenuItem3.PerformClick()
+        AnswerModals(DialogResult.No)
+        f1.MenuItem14.PerformClick()
+        Assert.True(f1.IsDisposed)
+
+        Dim f2 As Form1 = StartProgram()
+        AnswerModals(fmp)
+        f2.MenuItem2.PerformClick()
+        Dim maps() As MapForm = f2.MdiChildren.OfType(Of MapForm).ToArray()
+        Assert.Equal(11, maps.Length)
+        Assert.Equal(File.ReadAllText(lastMap), File.ReadAllText(maps.Single(Function(m) m.Text = "Flow Map 10 - Gross").thisSource))
+        f2.Dispose()
     End Sub
 End Class
