@@ -184,10 +184,8 @@ Public Class Form1
         End If
     End Sub
     Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
-        g_projProperties.Close()
-        g_pointForm.Close()
-        g_matrixForm.Close()
-        g_placesForm.Close()
+        ' closeApp closes the shared forms once the user answers Yes or No; closed before the
+        ' question, a form never shown would be disposed even when the answer is Cancel.
         Me.Close()
     End Sub
 
@@ -200,13 +198,16 @@ Public Class Form1
             Dim tmp As Form = CType(children(i), Form)
             tmp.Close()
         Next
-        ' Resets shared state after the child windows close. The View items are disabled again
-        ' because the new project has no points, table or names loaded.
+        ' Resets shared state after the child windows close. The View items and the Clear
+        ' Selections and Create Flow Map buttons are disabled again because the new project has no
+        ' points, table or names loaded.
         setGlobalDefaults()
         Text = "Flow Mapper"
         MenuItem15.Enabled = False
         MenuItem20.Enabled = False
         MenuItem5.Enabled = False
+        ToolBarButton3.Enabled = False
+        ToolBarButton5.Enabled = False
     End Sub
     Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
         g_placesForm.MdiParent = Me
@@ -243,16 +244,16 @@ Public Class Form1
             g_startupForm.Hide()
 
             Dim ptFileName = OpenFileDialog1.FileName
-            ' A case-sensitive match anywhere in the path sends the file to the shapefile reader;
+            ' A match anywhere in the path, in any case, sends the file to the shapefile reader;
             ' every other name goes to the plain point reader.
-            If InStr(ptFileName, ".shp") <> 0 Then
+            If InStr(ptFileName, ".shp", CompareMethod.Text) <> 0 Then
                 loadPointsFromShapeFile(ptFileName, Me)
             Else
                 loadPoints(ptFileName, Me)
             End If
-        End If
 
-        MenuItem15.Enabled = True
+            MenuItem15.Enabled = True
+        End If
     End Sub
     ''' <summary>Handles the Interaction Table Dialog from the Main Form's Load Menu</summary>
     ''' <param name="sender"></param>
@@ -316,8 +317,9 @@ Public Class Form1
             oSR.Close()
             oFS.Close()
             g_placesForm.ListBox1.EndUpdate()
-            ' Appends only the file name, the text after the last backslash, to the window title.
-            g_placesForm.Text = g_placesForm.Text & " - " & Strings.Right(sFName, Len(sFName) - InStrRev(sFName, "\"))
+            ' The file name, the text after the last backslash, replaces any earlier one in the
+            ' window title.
+            g_placesForm.Text = Split(g_placesForm.Text, " - ")(0) & " - " & Strings.Right(sFName, Len(sFName) - InStrRev(sFName, "\"))
             MenuItem20.Enabled = True
         End If
     End Sub

@@ -40,6 +40,7 @@ Public Class Form2
     Dim intCount As Integer                      'counter in loading data points
     Dim intName As Integer                       'number of substring (pty name)
     Dim singleX, singleY As Single                'X,Y values of point (stored in file)
+    Dim separators() As Char = {" "c, ControlChars.Tab, ","c}    'what may stand between X and Y
 
     If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
@@ -57,15 +58,15 @@ Public Class Form2
         strItem = sr.ReadLine()
         strItem = strItem.Trim       '(removes leading and trailing spaces)
 
-        ' Blank and single-character lines are skipped and do not use up a point number.
-        If Len(strItem) > 1 Then
+        ' Blank and single-character lines, and lines of one value, are skipped and do not use
+        ' up a point number.
+        If Len(strItem) > 1 And strItem.IndexOfAny(separators) > 0 Then
           'mark off end of string section
-          intName = InStr(strItem, " ")
+          intName = strItem.IndexOfAny(separators) + 1
 
           'Put data values from strItem to shape points() array
           singleX = CSng(strItem.Substring(0, intName - 1))
-          ' InStr is 1-based, so for "1.5 2.0" intName is 4, X is "1.5" and Y is "2.0"; a line
-          ' with no space gives a length of -1 and Substring throws.
+          ' intName counts from 1, so for "1.5 2.0" intName is 4, X is "1.5" and Y is "2.0".
           singleY = CSng(strItem.Substring(intName))
 
 
@@ -117,11 +118,10 @@ Public Class Form2
     intRow = Grid1.Rows
 
 
-    Grid1.Redim(intRow + 1, 4)
+    Grid1.Redim(intRow + 1, 3)
     Grid1.Item(intRow, 0) = New SourceGrid.Cell(intRow)
     Grid1.Item(intRow, 1) = New SourceGrid.Cell("")
     Grid1.Item(intRow, 2) = New SourceGrid.Cell("")
-    Grid1.Item(intRow, 3) = New SourceGrid.Cell("")
 
     Grid1.Item(intRow, 1).CellEditor = New SourceGrid.CellEditor.TextBoxEditor
     Grid1.Item(intRow, 2).CellEditor = New SourceGrid.CellEditor.TextBoxEditor

@@ -145,8 +145,7 @@ Public Class Form4
         ' for example an unknown width becomes "0.25".
         polywidth_c.SelectedIndex = getIndexFromcombo(polywidth_c, g_backPolyStrokeWidth)
         pointwidth_c.SelectedIndex = getIndexFromcombo(pointwidth_c, g_pointStrokeWidth)
-        ' g_pointRadius holds a rounded Integer, so fractional sizes do not round-trip. "0.25" is
-        ' kept as 0, matches no item and reloads as the first entry. "2.5" is kept as 2.
+        ' g_pointRadius is a Single, so fractional sizes such as "0.25" and "2.5" round-trip.
         pointradius_c.SelectedIndex = getIndexFromcombo(pointradius_c, g_pointRadius)
 
         pointstyle_c.SelectedIndex = getIndexFromcombo(pointstyle_c, g_pointSymbol)
@@ -167,6 +166,8 @@ Public Class Form4
         TextBox5.Text = g_lineMaxWidth
         TextBox6.Text = g_flowTransparency
 
+        ' The reverse box is set first, so the gradient swatches are painted once, in its order.
+        CheckBox1.Checked = g_lineGradientColorReversed
         ComboBox2.SelectedIndex = getIndexFromcombo(ComboBox2, g_lineGradientColor)
         ' The stored number is used directly as the index, so g_flowSort must be 0 or 1 in list
         ' order, matching ComboBox1_SelectedIndexChanged. Any other value throws
@@ -212,12 +213,26 @@ Public Class Form4
 
         ' Type 1 is width proportional to flow (RadioButton2), and type 0 is fixed width
         ' (RadioButton1).
+        ' Checking a radio button here raises its handler, which writes the same setting back.
         If g_lineWidthType = 1 Then
+            RadioButton2.Checked = True
             TextBox5.Enabled = True
             flowwidth_c.Enabled = False
         Else
+            RadioButton1.Checked = True
             TextBox5.Enabled = False
             flowwidth_c.Enabled = True
+        End If
+        Select Case g_flowThresholdType
+            Case 0 : RadioButton3.Checked = True
+            Case 1 : RadioButton4.Checked = True
+            Case 2 : RadioButton7.Checked = True
+            Case 3 : RadioButton14.Checked = True
+        End Select
+        If g_flowThinLineThresholdType = 0 Then
+            RadioButton5.Checked = True
+        Else
+            RadioButton6.Checked = True
         End If
         ' Only threshold type 0, the percentage option, uses TextBox4.
         If g_flowThresholdType = 0 Then
@@ -228,9 +243,11 @@ Public Class Form4
         ' Fill type 1 is the gradient chosen in ComboBox2, and type 0 is the solid colour picked
         ' with Button6.
         If g_lineFillType = 1 Then
+            RadioButton9.Checked = True
             ComboBox2.Enabled = True
             Button6.Enabled = False
         Else
+            RadioButton8.Checked = True
             ComboBox2.Enabled = False
             Button6.Enabled = True
         End If
@@ -284,8 +301,7 @@ Public Class Form4
         g_backPolyStrokeWidth = polywidth_c.SelectedItem
     End Sub
     Private Sub pointRadius_c_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pointradius_c.SelectedIndexChanged
-        ' CInt rounds half to even: "0.75" gives 1, "2.5" gives 2, "3.5" gives 4.
-        g_pointRadius = CInt(CSng(pointradius_c.SelectedItem))
+        g_pointRadius = CSng(pointradius_c.SelectedItem)
     End Sub
     Private Sub pointstyle_c_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pointstyle_c.SelectedIndexChanged
         g_pointSymbol = pointstyle_c.SelectedItem
@@ -433,8 +449,8 @@ Public Class Form4
     End Sub
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
         g_lineGradientColor = ComboBox2.SelectedItem
-        ' Panel12 shows the dark end and Panel11 the light end. This always paints them in
-        ' unreversed order.
+        ' Panel12 shows the dark end and Panel11 the light end; with Reversed checked the two are
+        ' swapped, as CheckBox1 swaps them.
         If g_lineGradientColor = "Red" Then
             Panel12.BackColor = Drawing.Color.Red
             Panel11.BackColor = Drawing.Color.FromArgb(255, 230, 230)
@@ -447,6 +463,11 @@ Public Class Form4
         ElseIf g_lineGradientColor = "Gray" Then
             Panel12.BackColor = Drawing.Color.FromArgb(30, 30, 30)
             Panel11.BackColor = Drawing.Color.FromArgb(230, 230, 230)
+        End If
+        If g_lineGradientColorReversed Then
+            Dim thisColor As Color = Panel11.BackColor
+            Panel11.BackColor = Panel12.BackColor
+            Panel12.BackColor = thisColor
         End If
     End Sub
 #End Region 'Flow Color
@@ -580,12 +601,13 @@ Public Class Form4
     End Sub
 
     ''' <summary>
-    ''' The handler does not test Checked, so it also runs while the button is being cleared because
-    ''' RadioButton13 was picked. The places or grid selection is then cleared as well.
+    ''' Runs only when the button is checked: cleared because RadioButton13 was picked, it leaves
+    ''' the places or grid selection for the selected location flow.
     ''' </summary>
     Private Sub RadioButton12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton12.CheckedChanged
         Dim locBool As Boolean
         locBool = True
+        If RadioButton12.Checked = False Then Exit Sub
         g_flowSel = False
         arrowstyle_c.Enabled = False
         flowtype_c.Enabled = True

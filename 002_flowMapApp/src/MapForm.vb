@@ -68,6 +68,9 @@ Public Class MapForm
                 '[in] int nYSrc,        // y-coordinate of source upper-left corner
                 '[in] DWORD dwRop);
                 myImage.Save(fileSaveName, System.Drawing.Imaging.ImageFormat.Png)
+                g1.Dispose()
+                g.Dispose()
+                myImage.Dispose()
 
                 otherstatus.Text = "Exported to: " + fileSaveName
 
@@ -98,6 +101,9 @@ Public Class MapForm
                 '[in] int nYSrc,        // y-coordinate of source upper-left corner
                 '[in] DWORD dwRop);
                 myImage.Save(fileSaveName, System.Drawing.Imaging.ImageFormat.Bmp)
+                g1.Dispose()
+                g.Dispose()
+                myImage.Dispose()
                 otherstatus.Text = "Exported to: " + fileSaveName
 
 
@@ -129,10 +135,13 @@ Public Class MapForm
                 '[in] int nYSrc,        // y-coordinate of source upper-left corner
                 '[in] DWORD dwRop);
                 myImage.Save(fileSaveName, System.Drawing.Imaging.ImageFormat.Tiff)
+                g1.Dispose()
+                g.Dispose()
+                myImage.Dispose()
                 otherstatus.Text = "Exported to: " + fileSaveName
 
 
-            ElseIf Microsoft.VisualBasic.Right(fileSaveName, 3) = "htm" Or Microsoft.VisualBasic.Right(fileSaveName, 3) = "HTM" Or Microsoft.VisualBasic.Right(fileSaveName, 3) = "html" Or Microsoft.VisualBasic.Right(fileSaveName, 3) = "HTML" Then
+            ElseIf Microsoft.VisualBasic.Right(fileSaveName, 3) = "htm" Or Microsoft.VisualBasic.Right(fileSaveName, 3) = "HTM" Or Microsoft.VisualBasic.Right(fileSaveName, 4) = "html" Or Microsoft.VisualBasic.Right(fileSaveName, 4) = "HTML" Then
                 Dim pos As Integer
                 Dim fssvg As String
                 Dim htmltext As String
@@ -151,7 +160,7 @@ Public Class MapForm
                 ' The page refers to the SVG by bare file name, so it resolves only while the SVG
                 ' sits in the same folder. For "C:\maps\flow.htm", SRC is "flow.svg" and NAME and
                 ' ID are "flow".
-                htmltext = htmltext & "<p align=center><EMBED SRC=""" & Microsoft.VisualBasic.Left(svgname, Len(svgname) - 3) & "svg"" width=1000 height=1000 NAME=""" & Microsoft.VisualBasic.Left(svgname, Len(svgname) - 4) & """ ID=""" & Microsoft.VisualBasic.Left(svgname, Len(svgname) - 4) & """ type=""image/svg-xml""></p>"
+                htmltext = htmltext & "<p align=center><EMBED SRC=""" & Microsoft.VisualBasic.Left(svgname, InStrRev(svgname, ".")) & "svg"" width=1000 height=1000 NAME=""" & Microsoft.VisualBasic.Left(svgname, InStrRev(svgname, ".") - 1) & """ ID=""" & Microsoft.VisualBasic.Left(svgname, InStrRev(svgname, ".") - 1) & """ type=""image/svg-xml""></p>"
 
                 htmltext = htmltext & "</BODY>"
                 htmltext = htmltext & "</HTML>"
@@ -165,7 +174,7 @@ Public Class MapForm
                 fssvg = thisSource
                 ' The SVG goes beside the page under the same base name, overwriting any earlier
                 ' copy.
-                System.IO.File.Copy(fssvg, Microsoft.VisualBasic.Left(fileSaveName, fileSaveName.Length - 3) & "svg", True)
+                System.IO.File.Copy(fssvg, Microsoft.VisualBasic.Left(fileSaveName, InStrRev(fileSaveName, ".")) & "svg", True)
                 otherstatus.Text = "Map Exported as a web page with embedded SVG (HTML & SVG) to: " + fileSaveName
 
 

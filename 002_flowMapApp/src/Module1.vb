@@ -42,7 +42,7 @@ Module Module1
     Public g_pointFillColor As Color
     Public g_pointStrokeColor As Color
     Public g_pointStrokeWidth As Single
-    Public g_pointRadius As Integer
+    Public g_pointRadius As Single
     Public g_pointSymbol As String
 
     'Flow bands

@@ -129,9 +129,8 @@ Module Module2
         Dim myWriter As New StreamWriter(myInfo)
 
         ' The project file is a list of key and value line pairs with "#" lines between them.
-        ' openProject skips blank lines and every line that contains "#", and takes the remaining
-        ' lines alternately as key and value. A value that is empty or contains "#", such as a map
-        ' title, is therefore dropped, and every later pair is read shifted by one.
+        ' openProject skips blank lines and lines that contain "#" between the pairs, and takes the
+        ' line after each key as its value, so a value may be empty or contain "#".
         myWriter.WriteLine("#Flow Map Project File")
         myWriter.WriteLine("#")
         myWriter.WriteLine("PROJECT_NAME")
@@ -390,7 +389,7 @@ Module Module2
         aName = strArray(0)
         aStyle = Nothing
 
-        'FOR NOW IT WILL ONLY CONSIDER BOLD AND REGULAR...SINCE MULTIPLE STYLES MUST BE SEPERATED BY |
+        'BOLD AND ITALIC ARE BOTH KEPT...MULTIPLE STYLES ARE COMBINED WITH Or
         If strArray(1) = "True" Then
             aStyle = FontStyle.Bold
 
@@ -400,15 +399,15 @@ Module Module2
         End If
 
         If strArray(2) = "True" Then
-            aStyle = FontStyle.Italic
+            aStyle = aStyle Or FontStyle.Italic
 
         Else
-            aStyle = FontStyle.Regular
+            aStyle = aStyle Or FontStyle.Regular
 
         End If
 
-        ' CInt rounds the size to whole points, so a saved size of 11.25 loads as 11.
-        tmpFont = New Font(aName, CInt(strArray(3)), aStyle)
+        ' CSng keeps a fractional size, so a saved size of 11.25 loads as 11.25.
+        tmpFont = New Font(aName, CSng(strArray(3)), aStyle)
 
         Return tmpFont
 
@@ -451,7 +450,8 @@ Module Module2
                     Dim saveName As String
 
                     saveName = parent.SaveFileDialog1.FileName
-                    g_PROJECT_NAME = Right(saveName, Len(saveName) - InStrRev(saveName, "\"))
+                    ' The name drops ".fmp", as File > Save Project's does.
+                    g_PROJECT_NAME = Right(Left(saveName, Len(saveName) - 4), Len(saveName) - 4 - InStrRev(saveName, "\"))
 
                     If saveProject(saveName) Then
 
@@ -490,10 +490,10 @@ Module Module2
             tmpStr = myReader.ReadLine
             tmpStr = tmpStr.Trim
 
-            If Len(tmpStr) > 0 Then
-                ' InStr returns a position, and any nonzero position counts as True, so a line
-                ' with "#" anywhere in it is skipped as a separator.
-                If InStr(tmpStr, "#") Then
+            ' The line after a key is its value, even when it is empty or holds a "#", such as a map
+            ' title. Otherwise blank lines and lines with "#" anywhere in them are skipped.
+            If Len(tmpStr) > 0 Or isvarname = 2 Then
+                If InStr(tmpStr, "#") <> 0 And isvarname = 1 Then
                 Else
                     If isvarname = 1 Then
                         varname = tmpStr
@@ -522,6 +522,7 @@ Module Module2
         parent.MenuItem5.Enabled = True
 
         g_Project_Open = True
+        Return True
 
     End Function
 
@@ -933,7 +934,7 @@ Module Module2
         g_placesForm.ListBox1.EndUpdate()
 
         g_pointForm.Grid1.AutoSizeAll()
-        g_pointForm.Text = g_pointForm.Text & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
+        g_pointForm.Text = Split(g_pointForm.Text, " - ")(0) & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
 
         If nameField <> "" Then
             g_usePlaceNames = True
@@ -999,7 +1000,7 @@ Module Module2
             .AutoSizeAll()
         End With
 
-        g_matrixForm.Text = g_matrixForm.Text & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
+        g_matrixForm.Text = Split(g_matrixForm.Text, " - ")(0) & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
         g_matrixForm.MdiParent = parent
         g_matrixForm.Show()
         Return True
@@ -1035,9 +1036,8 @@ Module Module2
     End Function
 
     ''' <summary>
-    ''' Each line holds an X and a Y, split at the first space, or at the first comma if there is no
-    ''' space. A line with neither makes Substring throw. Trimmed lines of one character or less are
-    ''' skipped.
+    ''' Each line holds an X and a Y, split at the first space or tab, or at the first comma if there
+    ''' is neither. Trimmed lines of one character or less, and lines of one value, are skipped.
     ''' </summary>
     Public Function loadPoints(ByVal aFN As String, ByVal parent As Form1) As Boolean
         g_pointForm.MdiParent = parent
@@ -1059,8 +1059,8 @@ Module Module2
             tmpStr = myReader.ReadLine
             tmpStr = tmpStr.Trim
 
-            If Len(tmpStr) > 1 Then
-                x = InStr(tmpStr, " ") 'May change for different delimiters
+            If Len(tmpStr) > 1 And tmpStr.IndexOfAny(valueSeparators) > 0 Then
+                x = InStr(Replace(tmpStr, vbTab, " "), " ") 'May change for different delimiters
                 If x = 0 Then
                     x = InStr(tmpStr, ",")
                 End If
@@ -1109,7 +1109,7 @@ Module Module2
         End While
 
         g_pointForm.Grid1.AutoSizeAll()
-        g_pointForm.Text = g_pointForm.Text & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
+        g_pointForm.Text = Split(g_pointForm.Text, " - ")(0) & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
         myReader.Close()
         myInfo.Close()
 
@@ -1307,7 +1307,7 @@ Module Module2
         g_placesForm.ListBox1.EndUpdate()
 
         g_placesForm.MdiParent = parent
-        g_placesForm.Text = g_placesForm.Text & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
+        g_placesForm.Text = Split(g_placesForm.Text, " - ")(0) & " - " & Right(aFN, Len(aFN) - InStrRev(aFN, "\"))
 
         g_placesForm.Show()
 

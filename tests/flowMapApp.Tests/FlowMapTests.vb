@@ -100,16 +100,15 @@ Public Class FlowMapTests
 
     <Fact>
     Public Sub SelectedLocationFlowsOutByRowAndInByColumn()
-        g_flowSel = True
         g_flowThresholdType = 2
-        Dim asked As List(Of String) = AnswerModals(DialogResult.OK)
-        ClickToolbarButton(f1.ToolBar1, 4)
-        Assert.Single(asked)
-        Assert.Equal(0, g_svgFiles.Count)
-
+        f1.MenuItem10.PerformClick()
         g_useSelectionSet = True
         g_selectionSet = 0
         g_selectionType = "row"
+        ' Project Settings, shown on Calculate All Flows: Calculate Selected Location Flow keeps
+        ' the location picked since.
+        g_projProperties.RadioButton13.Checked = True
+        Assert.True(g_flowSel And g_useSelectionSet)
         Dim flows As List(Of XmlElement) = CreateMap()
         Assert.Equal(New String() {"flow-1-2", "flow-1-3"}, Ids(flows))
         Assert.All(flows, Sub(f) Assert.True(Corners(f).Length > 4, "arrowhead"))
@@ -117,6 +116,33 @@ Public Class FlowMapTests
 
         g_selectionType = "col"
         Assert.Equal(New String() {"flow-3-1", "flow-2-1"}, Ids(CreateMap()))
+
+        ' Cleared, there is no location to draw.
+        ClickToolbarButton(f1.ToolBar1, 3)
+        Dim asked As List(Of String) = AnswerModals(DialogResult.OK)
+        ClickToolbarButton(f1.ToolBar1, 4)
+        Assert.Single(asked)
+        Assert.Equal(2, g_svgFiles.Count)
+        f1.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ProjectSettingsShowsTheSettings_ItsControlsWriteThem()
+        g_lineWidthType = 0 : g_flowThresholdType = 3 : g_flowThinLineThresholdType = 0
+        g_lineFillType = 1 : g_lineGradientColor = "Blue" : g_lineGradientColorReversed = True
+
+        f1.MenuItem10.PerformClick()
+
+        With g_projProperties
+            Assert.True(.RadioButton1.Checked And .RadioButton14.Checked And .RadioButton5.Checked And .RadioButton9.Checked And .CheckBox1.Checked)
+            Assert.Equal(New Object() {0, 3, 0, 1, True}, New Object() {g_lineWidthType, g_flowThresholdType, g_flowThinLineThresholdType, g_lineFillType, g_lineGradientColorReversed})
+            ' Reversed: the light end's swatch shows the dark colour.
+            Assert.Equal(Color.Blue, .Panel11.BackColor)
+            .ComboBox2.SelectedItem = "Green"
+            Assert.Equal(Color.Green, .Panel11.BackColor)
+            .pointradius_c.SelectedItem = "0.25"
+            Assert.Equal(0.25!, g_pointRadius)
+        End With
         f1.Dispose()
     End Sub
 

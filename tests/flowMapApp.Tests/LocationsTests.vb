@@ -5,7 +5,8 @@ Public Class LocationsTests
     <Fact>
     Public Sub PointFileFillsLocationsAndGrid_SavePointsWritesThemBack()
         Dim f1 As Form1 = StartProgram()
-        Dim pts As String = DataFile("cities.pts", "10 20", "", "30.5,40", "50 60")
+        ' A line of one value holds no location; tabs part values as spaces do.
+        Dim pts As String = DataFile("cities.pts", "10 20", "", "30.5,40", "12.5", "50" & vbTab & "60")
 
         loadPoints(pts, f1)
 
@@ -18,6 +19,13 @@ Public Class LocationsTests
         Dim saved As String = pts & ".saved"
         savePoints(saved)
         Assert.Equal(New String() {"10 20", "30.5 40", "50 60"}, File.ReadAllLines(saved))
+
+        ' The Locations window's Load Points reads the same file to the same locations.
+        ReDim g_dataPoints(0)
+        AnswerModals(pts)
+        g_pointForm.MenuItem2.PerformClick()
+        Assert.Equal(New PointF() {New PointF(10, 20), New PointF(30.5, 40), New PointF(50, 60), New PointF()}, g_dataPoints)
+        Assert.Equal(4, g_pointForm.Grid1.Rows)
         f1.Dispose()
     End Sub
 

@@ -34,6 +34,7 @@ Public Class NamesTests
         Next
 
         Assert.Equal(New Object() {"1: Alpha", "2: Beta", "3: Gamma", "4: Delta"}, g_placesForm.ListBox1.Items.Cast(Of Object).ToArray())
+        Assert.Equal("Location Names - " & plc, g_placesForm.Text)
         f1.Dispose()
     End Sub
 End Class

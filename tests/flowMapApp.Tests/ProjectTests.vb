@@ -20,9 +20,9 @@ Public Class ProjectTests
         g_lineArrowStyle = 2 : g_lineWidth = 7
         g_useSelectionSet = True : g_selectionType = "row" : g_selectionSet = 2
         g_mapBackgroundColor = Color.FromArgb(19, 20, 21)
-        g_defaultFont = New Font(FontFamily.GenericSerif, 12) : g_defaultFontColor = Color.FromArgb(22, 23, 24)
+        g_defaultFont = New Font(FontFamily.GenericSerif, 12.75, FontStyle.Bold) : g_defaultFontColor = Color.FromArgb(22, 23, 24)
         g_titleFont = New Font(FontFamily.GenericMonospace, 20) : g_titleFontColor = Color.FromArgb(25, 26, 27)
-        g_showMapTitle = True : g_showMapStats = True : g_mapTitle = "Trade 2026" : g_mapTitleUseDefaultFont = True
+        g_showMapTitle = True : g_showMapStats = True : g_mapTitle = "#1 in trade, 2026" : g_mapTitleUseDefaultFont = True
         g_mapTitleLocation = "Bottom - Left" : g_mapStatisticsLocation = "Top - Right"
         g_lineFillType = 1 : g_lineGradientColor = "Gray" : g_lineGradientColorReversed = True
         g_lineStrokeType = 0 : g_lineWidthType = 0 : g_lineMaxWidth = 30
@@ -127,6 +127,8 @@ Public Class ProjectTests
             Assert.Equal(answers(0) = DialogResult.Cancel, Not f1.IsDisposed)
             ' Only a real close deletes the map window's file.
             Assert.Equal(answers(0) = DialogResult.Cancel, File.Exists(aMap.thisSource))
+            ' Cancel leaves Project Settings, never shown, to show later.
+            Assert.Equal(answers(0) = DialogResult.Cancel, Not g_projProperties.IsDisposed)
             f1.Dispose()
         Next
         Assert.Contains("SVGMAP_0", File.ReadAllLines(fmp))
@@ -154,8 +156,10 @@ Public Class ProjectTests
         AnswerModals(fmp)
         f1.MenuItem2.PerformClick()
         Assert.Equal(11, f1.MdiChildren.OfType(Of MapForm).Count())
-        AnswerModals(fmp, DialogResult.OK)
-        f1.MenuItem3.PerformClick()
+        ' Opened again, the open project is first saved over itself: Yes, its name, overwrite.
+        AnswerModals(fmp, DialogResult.Yes, fmp, DialogResult.OK)
+        f1.MenuItem2.PerformClick()
+        Assert.Equal(11, f1.MdiChildren.OfType(Of MapForm).Count())
         AnswerModals(DialogResult.No)
         f1.MenuItem14.PerformClick()
         Assert.True(f1.IsDisposed)
