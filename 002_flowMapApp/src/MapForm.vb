@@ -27,8 +27,9 @@ Public Class MapForm
 
 
     ''' <summary>
-    ''' Picks the format from the last three characters of the file name. Only all-lowercase or
-    ''' all-uppercase extensions match, so a name like "map.Png" ends at the not-saved message.
+    ''' Picks the format from the last three characters of the file name, four for "html". Only
+    ''' all-lowercase or all-uppercase extensions match, so a name like "map.Png" ends at the
+    ''' not-saved message.
     ''' </summary>
     Private Sub ToolBar1_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles ToolBar1.ButtonClick
         SendKeys.Send("^")

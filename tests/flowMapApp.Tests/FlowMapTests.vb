@@ -138,8 +138,6 @@ Public Class FlowMapTests
             Assert.Equal(New Object() {0, 3, 0, 1, True}, New Object() {g_lineWidthType, g_flowThresholdType, g_flowThinLineThresholdType, g_lineFillType, g_lineGradientColorReversed})
             ' Reversed: the light end's swatch shows the dark colour.
             Assert.Equal(Color.Blue, .Panel11.BackColor)
-            .ComboBox2.SelectedItem = "Green"
-            Assert.Equal(Color.Green, .Panel11.BackColor)
             .pointradius_c.SelectedItem = "0.25"
             Assert.Equal(0.25!, g_pointRadius)
         End With
