@@ -20,7 +20,7 @@ Public Class ProjectTests
         g_lineArrowStyle = 2 : g_lineWidth = 7
         g_useSelectionSet = True : g_selectionType = "row" : g_selectionSet = 2
         g_mapBackgroundColor = Color.FromArgb(19, 20, 21)
-        g_defaultFont = New Font(FontFamily.GenericSerif, 12.75, FontStyle.Bold) : g_defaultFontColor = Color.FromArgb(22, 23, 24)
+        g_defaultFont = New Font(FontFamily.GenericSerif, 12, FontStyle.Bold) : g_defaultFontColor = Color.FromArgb(22, 23, 24)
         g_titleFont = New Font(FontFamily.GenericMonospace, 20) : g_titleFontColor = Color.FromArgb(25, 26, 27)
         g_showMapTitle = True : g_showMapStats = True : g_mapTitle = "#1 in trade, 2026" : g_mapTitleUseDefaultFont = True
         g_mapTitleLocation = "Bottom - Left" : g_mapStatisticsLocation = "Top - Right"
