@@ -40,7 +40,6 @@ Public Class Form2
     Dim intCount As Integer                      'counter in loading data points
     Dim intName As Integer                       'number of substring (pty name)
     Dim singleX, singleY As Single                'X,Y values of point (stored in file)
-    Dim separators() As Char = {" "c, ControlChars.Tab, ","c}    'what may stand between X and Y
 
     If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
@@ -58,11 +57,12 @@ Public Class Form2
         strItem = sr.ReadLine()
         strItem = strItem.Trim       '(removes leading and trailing spaces)
 
+        'mark off end of string section
+        intName = strItem.IndexOfAny(valueSeparators) + 1
+
         ' Blank and single-character lines, and lines of one value, are skipped and do not use
         ' up a point number.
-        If Len(strItem) > 1 And strItem.IndexOfAny(separators) > 0 Then
-          'mark off end of string section
-          intName = strItem.IndexOfAny(separators) + 1
+        If Len(strItem) > 1 And intName > 1 Then
 
           'Put data values from strItem to shape points() array
           singleX = CSng(strItem.Substring(0, intName - 1))

@@ -953,8 +953,8 @@ Module Module2
         g_mapMaxY = Math.Max(g_mapMaxY, y)
     End Sub
 
-    ''' <summary>Values in the table and polygon files stand between spaces, tabs or commas.</summary>
-    Private ReadOnly valueSeparators() As Char = {" "c, ControlChars.Tab, ","c}
+    ''' <summary>Values in the point, table and polygon files stand between spaces, tabs or commas.</summary>
+    Friend ReadOnly valueSeparators() As Char = {" "c, ControlChars.Tab, ","c}
 
     ''' <summary>
     ''' Reads the interaction table: one row a line, blank lines skipped; row i, column j is the flow
