@@ -95,12 +95,11 @@ Public Class Form1
         ' buttons there changes which case runs, and index 2, the separator, matches no case.
         mx = ToolBar1.Buttons.IndexOf(e.Button)
 
-        Dim bUsePlacesFile As Boolean = True
         Select Case mx
             Case 3 'clear selection set
                 ' g_usePlaceNames picks which control holds the selection set: the place names
                 ' list once a names file is loaded, otherwise the interaction table grid.
-                If (g_usePlaceNames = bUsePlacesFile) Then
+                If g_usePlaceNames Then
                     g_placesForm.ListBox1.ClearSelected()
                     g_useSelectionSet = False
                 Else
@@ -325,10 +324,9 @@ Public Class Form1
     End Sub
 
     Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
-        Dim bUsePlaces As Boolean = True
         ' Same rule as the toolbar's clear button: once location names are loaded, the list box
         ' owns the selection, not the grid.
-        If (g_usePlaceNames = bUsePlaces) Then
+        If g_usePlaceNames Then
             'PLACE NAMES LIST BOX is IN USE
             g_placesForm.ListBox1.ClearSelected()
             g_useSelectionSet = False

@@ -137,8 +137,6 @@ Public Class Form4
 #Region "Properties Form Loader"
     Private Sub Form4_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'initialize all the controls to the values found in the set variables
-        Dim locBool As Boolean
-        locBool = True
 
         ' Setting SelectedIndex raises SelectedIndexChanged, which writes the selected item back
         ' to the global. A value missing from the list is therefore replaced by the first entry,
@@ -205,7 +203,7 @@ Public Class Form4
         TextBox1.Text = g_expectedMaxFlow
         CheckBox5.Checked = g_useExpectedMaxFlow
         TextBox2.Text = g_flowThresholdFlow
-        If g_useExpectedMaxFlow = locBool Then
+        If g_useExpectedMaxFlow Then
             TextBox1.Enabled = True
         Else
             TextBox1.Enabled = False
@@ -256,7 +254,7 @@ Public Class Form4
         Else
             ComboBox3.Enabled = False
         End If
-        If g_showMapTitle = locBool Then
+        If g_showMapTitle Then
             mapTitleTextBox.Enabled = True
         Else
             mapTitleTextBox.Enabled = False
@@ -421,10 +419,8 @@ Public Class Form4
 
 #Region "Flow Color"
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
-        Dim locBool As Boolean
-        locBool = True
         Dim thisColor As Color
-        If CheckBox1.Checked = locBool Then
+        If CheckBox1.Checked Then
             g_lineGradientColorReversed = True
             ' Both branches swap the two swatches, so each toggle reverses the shown gradient.
             ' Only the flag and the label text depend on the new state.
@@ -512,9 +508,7 @@ Public Class Form4
         defaultFontLabel.ForeColor = g_defaultFontColor
     End Sub
     Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
-        Dim locBool As Boolean
-        locBool = True
-        If CheckBox2.Checked = locBool Then
+        If CheckBox2.Checked Then
             g_showMapTitle = True
             mapTitleTextBox.Enabled = True
         Else
@@ -532,9 +526,7 @@ Public Class Form4
     End Sub
 
     Private Sub CheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox4.CheckedChanged
-        Dim locBool As Boolean
-        locBool = True
-        If CheckBox4.Checked = locBool Then
+        If CheckBox4.Checked Then
             g_mapTitleUseDefaultFont = True
         Else
             g_mapTitleUseDefaultFont = False
@@ -577,9 +569,7 @@ Public Class Form4
     End Sub
 
     Private Sub CheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox5.CheckedChanged
-        Dim locBool As Boolean
-        locBool = True
-        If CheckBox5.Checked = locBool Then
+        If CheckBox5.Checked Then
             g_useExpectedMaxFlow = True
             TextBox1.Enabled = True
         Else
@@ -605,15 +595,13 @@ Public Class Form4
     ''' the places or grid selection for the selected location flow.
     ''' </summary>
     Private Sub RadioButton12_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton12.CheckedChanged
-        Dim locBool As Boolean
-        locBool = True
         If RadioButton12.Checked = False Then Exit Sub
         g_flowSel = False
         arrowstyle_c.Enabled = False
         flowtype_c.Enabled = True
         ' Which selection is cleared depends on whether locations come from the place-name list or
         ' the matrix grid. Either way the selection set is switched off.
-        If g_usePlaceNames = locBool Then
+        If g_usePlaceNames Then
             g_placesForm.ListBox1.ClearSelected()
             g_useSelectionSet = False
         Else

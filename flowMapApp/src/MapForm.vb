@@ -220,12 +220,10 @@ Public Class MapForm
     ''' from navigating again.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim boolTrue As Boolean = True
-
-        If firstTime = boolTrue Then 'If this is the first time that the timer loop is reached, then change the state of the...
+        If firstTime Then 'If this is the first time that the timer loop is reached, then change the state of the...
 
             ' A missing file is reported in the status bar instead of being navigated to.
-            If System.IO.File.Exists(thisSource) = boolTrue Then
+            If System.IO.File.Exists(thisSource) Then
 
 
                 webbrowser.Navigate(thisSource)

@@ -77,8 +77,6 @@ Module Module2
     End Function
 
     Public Function saveProject(ByVal filename As String) As Boolean
-        Dim hasPlaceNames As Boolean = True
-
         Dim pointSaveName As String
         Dim matrixSaveName As String
         Dim backgroundPolySaveName As String
@@ -117,9 +115,8 @@ Module Module2
 
         End If
 
-        ' hasPlaceNames is always True, so this tests g_usePlaceNames alone. The same test guards
-        ' the PLACENAMES entry below, the only place placeNamesSaveName is read.
-        If g_usePlaceNames = hasPlaceNames Then
+        ' The same test guards the PLACENAMES entry below, the only place placeNamesSaveName is read.
+        If g_usePlaceNames Then
             placeNamesSaveName = filename.Substring(0, filename.Length - 4) + ".plc"
             savePlaceNames(placeNamesSaveName, g_placesForm.ListBox1.Items)
 
@@ -180,7 +177,7 @@ Module Module2
         ' Booleans are written as "True" or "False". assignGlobalVar treats any value other than
         ' exactly "True" as False.
         myWriter.WriteLine(g_usePlaceNames)
-        If g_usePlaceNames = hasPlaceNames Then
+        If g_usePlaceNames Then
             myWriter.WriteLine("#")
             myWriter.WriteLine("PLACENAMES")
             myWriter.WriteLine(Right(placeNamesSaveName, Len(placeNamesSaveName) - InStrRev(placeNamesSaveName, "\")))
