@@ -192,10 +192,9 @@ Public Class Form1
         Dim i As Integer
         ' MdiChildren returns an array, so closing forms inside the loop does not change what is
         ' being walked.
-        Dim children() As Object = Me.MdiChildren
+        Dim children() As Form = Me.MdiChildren
         For i = 0 To children.Length - 1
-            Dim tmp As Form = CType(children(i), Form)
-            tmp.Close()
+            children(i).Close()
         Next
         ' Resets shared state after the child windows close. The View items and the Clear
         ' Selections and Create Flow Map buttons are disabled again because the new project has no

@@ -14,8 +14,6 @@ Public Class Form2
       .Item(0, 1).BackColor = Color.LightSteelBlue
       .Item(0, 2).BackColor = Color.LightSteelBlue
       .AutoSizeAll()
-
-      Dim i, j As Integer
     End With
   End Sub
 
@@ -36,16 +34,14 @@ Public Class Form2
     'file object
     Dim sr As StreamReader                  'file i/o
 
-    Dim txtPointFile As String                        'name of points file
     Dim intCount As Integer                      'counter in loading data points
     Dim intName As Integer                       'number of substring (pty name)
     Dim singleX, singleY As Single                'X,Y values of point (stored in file)
 
     If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
 
-      Dim f As Object = OpenFileDialog1.FileName
       'opens file for reading
-      fs = New FileStream(CStr(f), FileMode.OpenOrCreate, FileAccess.Read, FileShare.Read)
+      fs = New FileStream(OpenFileDialog1.FileName, FileMode.OpenOrCreate, FileAccess.Read, FileShare.Read)
       sr = New StreamReader(fs)
 
       intCount = 1

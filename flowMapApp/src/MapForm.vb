@@ -44,7 +44,7 @@ Public Class MapForm
                 Me.Refresh()
                 ' The bitmap leaves out the toolbar and status bar. With the designer sizes, 847 -
                 ' 25 - 22 gives 720 x 800.
-                Dim myImage As Object = New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height - ToolBar1.Height - StatusBar1.Height, g)
+                Dim myImage As New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height - ToolBar1.Height - StatusBar1.Height, g)
                 Threading.Thread.Sleep(1000) 'wait for 1 second
                 Dim g1 As Graphics = Graphics.FromImage(myImage)
                 ' The source y starts at ToolBar1.Height, so bitmap row 0 is the first row under
@@ -81,7 +81,7 @@ Public Class MapForm
                 Dim g As Graphics = Me.CreateGraphics()
                 Dim hdc1, hdc2 As IntPtr
                 Me.Refresh()
-                Dim myImage As Object = New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height - ToolBar1.Height - StatusBar1.Height, g)
+                Dim myImage As New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height - ToolBar1.Height - StatusBar1.Height, g)
                 Threading.Thread.Sleep(1000) 'wait for 1 second
                 Dim g1 As Graphics = Graphics.FromImage(myImage)
                 hdc1 = g.GetHdc
@@ -115,7 +115,7 @@ Public Class MapForm
                 Dim g As Graphics = Me.CreateGraphics()
                 Dim hdc1, hdc2 As IntPtr
                 Me.Refresh()
-                Dim myImage As Object = New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height - ToolBar1.Height - StatusBar1.Height, g)
+                Dim myImage As New Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height - ToolBar1.Height - StatusBar1.Height, g)
                 Threading.Thread.Sleep(1000) 'wait for 1 second
                 Dim g1 As Graphics = Graphics.FromImage(myImage)
                 hdc1 = g.GetHdc
@@ -144,7 +144,6 @@ Public Class MapForm
 
             ElseIf Microsoft.VisualBasic.Right(fileSaveName, 3) = "htm" Or Microsoft.VisualBasic.Right(fileSaveName, 3) = "HTM" Or Microsoft.VisualBasic.Right(fileSaveName, 4) = "html" Or Microsoft.VisualBasic.Right(fileSaveName, 4) = "HTML" Then
                 Dim pos As Integer
-                Dim fssvg As String
                 Dim htmltext As String
                 Dim svgname As String
 
@@ -172,19 +171,17 @@ Public Class MapForm
                 sw.WriteLine(htmltext)
                 sw.Close()
                 fs.Close()
-                fssvg = thisSource
                 ' The SVG goes beside the page under the same base name, overwriting any earlier
                 ' copy.
-                System.IO.File.Copy(fssvg, Microsoft.VisualBasic.Left(fileSaveName, InStrRev(fileSaveName, ".")) & "svg", True)
+                System.IO.File.Copy(thisSource, Microsoft.VisualBasic.Left(fileSaveName, InStrRev(fileSaveName, ".")) & "svg", True)
                 otherstatus.Text = "Map Exported as a web page with embedded SVG (HTML & SVG) to: " + fileSaveName
 
 
             ElseIf Microsoft.VisualBasic.Right(fileSaveName, 3) = "svg" Or Microsoft.VisualBasic.Right(fileSaveName, 3) = "SVG" Then
                 ' Copy the source file to the destination directory, and allow an overwrite.
-                Dim fs As String = Me.thisSource
                 ' The export is the file the browser shows, so it outlives the temporary one
                 ' deleted on close.
-                System.IO.File.Copy(fs, fileSaveName, True)
+                System.IO.File.Copy(thisSource, fileSaveName, True)
                 otherstatus.Text = "Map Exported as vector SVG to: " + fileSaveName
 
             Else
@@ -243,7 +240,6 @@ Public Class MapForm
     ''' </summary>
     Private Sub webbrowser_StatusTextChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_StatusTextChangeEvent) Handles webbrowser.StatusTextChange
         flowstatus.Text = e.text
-        Return
     End Sub
 
 End Class

@@ -82,7 +82,7 @@ Module Module2
         Dim backgroundPolySaveName As String
         Dim placeNamesSaveName As String
         Dim i As Integer = 0
-        Dim strArray As Array
+        Dim strArray() As String
         Dim x As Boolean
 
         If g_dataPoints Is Nothing Then
@@ -377,14 +377,12 @@ Module Module2
 
     Public Function fontStringToFont(ByVal aStr As String) As Font
         '"Times New Roman,Bold,Italic,Size"
-        Dim strArray As Array
+        Dim strArray() As String
         Dim aName As String
         Dim aStyle As FontStyle
-        Dim tmpFont As Font
 
         strArray = aStr.Split(",")
         aName = strArray(0)
-        aStyle = Nothing
 
         'BOLD AND ITALIC ARE BOTH KEPT...MULTIPLE STYLES ARE COMBINED WITH Or
         If strArray(1) = "True" Then
@@ -404,9 +402,7 @@ Module Module2
         End If
 
         ' CSng keeps a fractional size, so a saved size of 11.25 loads as 11.25.
-        tmpFont = New Font(aName, CSng(strArray(3)), aStyle)
-
-        Return tmpFont
+        Return New Font(aName, CSng(strArray(3)), aStyle)
 
     End Function
 
@@ -415,20 +411,13 @@ Module Module2
     ''' always opaque. Color.Black gives "0,0,0".
     ''' </summary>
     Public Function colorToString(ByVal aColor As Color) As String
-        Dim aRed, aGreen, aBlue As Integer
-
-        aRed = aColor.R
-        aGreen = aColor.G
-        aBlue = aColor.B
-
-        Return aRed & "," & aGreen & "," & aBlue
+        Return aColor.R & "," & aColor.G & "," & aColor.B
 
     End Function
 
     Public Function openProject(ByVal afilename As String, ByVal parent As Form1) As Boolean
         Dim tmpStr As String
         Dim varname As String
-        Dim x As Integer
         Dim isvarname As Integer = 1
         Dim projfilepath As String
         Dim response As MsgBoxResult
@@ -450,9 +439,7 @@ Module Module2
                     ' The name drops ".fmp", as File > Save Project's does.
                     g_PROJECT_NAME = Right(Left(saveName, Len(saveName) - 4), Len(saveName) - 4 - InStrRev(saveName, "\"))
 
-                    If saveProject(saveName) Then
-
-                    End If
+                    saveProject(saveName)
 
                 End If
 
@@ -477,7 +464,6 @@ Module Module2
         Dim myInfo As New FileStream(afilename, FileMode.OpenOrCreate, FileAccess.Read, FileShare.Read)
         Dim myReader As New StreamReader(myInfo)
 
-        x = 1
         ' projfilepath keeps the trailing backslash, so "C:\maps\trip.fmp" gives "C:\maps\".
         projfilepath = Left(afilename, InStrRev(afilename, "\"))
 
@@ -866,10 +852,7 @@ Module Module2
         aGreen = CInt(Left(theval, x))
         aBlue = CInt(Right(theval, Len(theval) - x))
 
-        Dim colorToFormat As Color
-        colorToFormat = Color.FromArgb(aRed, aGreen, aBlue)
-
-        Return colorToFormat
+        Return Color.FromArgb(aRed, aGreen, aBlue)
 
     End Function
 
@@ -1122,14 +1105,7 @@ Module Module2
         ' Only Length - 1 points are written, which leaves out the empty last element that
         ' loadPoints adds. Each line is "X Y", the form loadPoints reads.
         While currentRow < g_dataPoints.Length - 1
-            Dim tmpX As Object
-            Dim tmpY As Object
-
-            tmpX = g_dataPoints(currentRow).X
-            tmpY = g_dataPoints(currentRow).Y
-
-
-            myWriter.WriteLine(tmpX & " " & tmpY)
+            myWriter.WriteLine(g_dataPoints(currentRow).X & " " & g_dataPoints(currentRow).Y)
 
 
             currentRow += 1
@@ -1185,20 +1161,16 @@ Module Module2
     ''' line, so an empty collection gives a file holding only "e".
     ''' </summary>
     Public Function saveBackgroundPolys(ByVal aFN As String) As Boolean
-        Dim aPoly As New Polygon
+        Dim aPoly As Polygon
         Dim numRowsInPoly As Integer
         Dim cnt As Integer
-        Dim i As Integer
 
         Dim myInfo As New FileStream(aFN, FileMode.Create, FileAccess.ReadWrite)
         Dim myWriter As New StreamWriter(myInfo)
 
-        i = 0
-        cnt = 0
         For Each aPoly In g_backgroundPolyColl
 
             numRowsInPoly = aPoly.Length
-            i = i + 1
             myWriter.WriteLine(-9)
 
             For cnt = 1 To numRowsInPoly - 1
@@ -1216,14 +1188,12 @@ Module Module2
 
     End Function
 
-    Public Function saveAllOpenMaps(ByVal destPath As String) As Array
+    Public Function saveAllOpenMaps(ByVal destPath As String) As String()
         Dim fn As String
-        Dim tmpStr As String
         Dim i As Integer
         'Make size variable for imput , must use redim
         Dim pathArray(1) As String
         Dim j As Integer
-        Dim tmparray As Array
 
 
         i = 0
@@ -1239,8 +1209,7 @@ Module Module2
         Next
 
         For Each fn In g_svgFileType
-            tmpStr = CStr(fn)
-            pathArray(j) = tmpStr
+            pathArray(j) = fn
             'Dynamic redim with currenct data stored in place
             ReDim Preserve pathArray(j + 1)
             j = j + 1
@@ -1249,8 +1218,7 @@ Module Module2
 
         ' The returned array always ends with one unused slot: with two entries it has length 3,
         ' and index 2 is Nothing.
-        tmparray = pathArray
-        Return tmparray
+        Return pathArray
 
     End Function
 
