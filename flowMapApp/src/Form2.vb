@@ -35,7 +35,7 @@ Public Class Form2
     Dim sr As StreamReader                  'file i/o
 
     Dim intCount As Integer                      'counter in loading data points
-    Dim intName As Integer                       'number of substring (pty name)
+    Dim intSeparator As Integer                  'position of the X/Y separator, from 1
     Dim singleX, singleY As Single                'X,Y values of point (stored in file)
 
     If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
@@ -54,16 +54,17 @@ Public Class Form2
         strItem = strItem.Trim       '(removes leading and trailing spaces)
 
         'mark off end of string section
-        intName = strItem.IndexOfAny(valueSeparators) + 1
+        intSeparator = strItem.IndexOfAny(valueSeparators) + 1
 
         ' Blank and single-character lines, and lines of one value, are skipped and do not use
         ' up a point number.
-        If Len(strItem) > 1 And intName > 1 Then
+        If Len(strItem) > 1 And intSeparator > 1 Then
 
           'Put data values from strItem to shape points() array
-          singleX = CSng(strItem.Substring(0, intName - 1))
-          ' intName counts from 1, so for "1.5 2.0" intName is 4, X is "1.5" and Y is "2.0".
-          singleY = CSng(strItem.Substring(intName))
+          singleX = CSng(strItem.Substring(0, intSeparator - 1))
+          ' intSeparator counts from 1, so for "1.5 2.0" intSeparator is 4, X is "1.5" and Y is
+          ' "2.0".
+          singleY = CSng(strItem.Substring(intSeparator))
 
 
           ' Row 0 is the header, so point n sits in row n and the grid has one more row than

@@ -196,7 +196,7 @@ Public Class MapForm
     ''' get here), deletes this map's temporary SVG and drops its entries, keyed by thisMapNum as
     ''' text, from Module1.g_svgFiles and Module1.g_svgFileType.
     ''' </summary>
-    Private Sub Form5_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub MapForm_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
         ' The path is read before Remove because it comes from the entry being removed.
         Dim svgfilename As String = Module1.g_svgFiles(CStr(thisMapNum))
